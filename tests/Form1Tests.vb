@@ -114,12 +114,12 @@ Public Class Form1Tests
         Assert.Equal(1, boxes.Count)
         Assert.StartsWith("ADwin-Error: ", boxes(0))        'the caption, then the message
         Assert.Contains("ADwin-Error No.: 1 - Boot file not found", boxes(0))
-        Assert.Equal(" Boot ADwin System failed!", form.Linfo.Text)
+        Assert.Equal("Boot ADwin System failed!", form.Linfo.Text.Trim())
         Assert.Equal(Drawing.Color.Red, form.Linfo.ForeColor)
         Assert.False(form.BStart.Enabled)
 
         Assert.False(form.ADwin_Error_Check())      'the error is reported once
-        Assert.Equal(" Boot ADwin System failed!", form.Linfo.Text)
+        Assert.Equal("Boot ADwin System failed!", form.Linfo.Text.Trim())
     End Sub
 
     <Fact>

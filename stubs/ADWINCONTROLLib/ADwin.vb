@@ -58,10 +58,7 @@ Public Class ADwinClass
     End Sub
 
     Public Sub Start_Process(ByVal no As Integer) Implements ADwin.Start_Process
-        If Not loaded(no) Then
-            Last_Error = ERR_NOT_LOADED
-            Exit Sub
-        End If
+        If Not IsLoaded(no) Then Exit Sub
         running = True
         par(10) = 1
         samples = ReadSamples()
@@ -69,10 +66,7 @@ Public Class ADwinClass
     End Sub
 
     Public Sub Stop_Process(ByVal no As Integer) Implements ADwin.Stop_Process
-        If Not loaded(no) Then
-            Last_Error = ERR_NOT_LOADED
-            Exit Sub
-        End If
+        If Not IsLoaded(no) Then Exit Sub
         running = False
         par(10) = 0
     End Sub
@@ -102,6 +96,11 @@ Public Class ADwinClass
             Case ERR_NOT_LOADED : Return "Process not loaded"
             Case Else : Return "Unknown error"
         End Select
+    End Function
+
+    Private Function IsLoaded(ByVal no As Integer) As Boolean
+        If Not loaded(no) Then Last_Error = ERR_NOT_LOADED
+        Return loaded(no)
     End Function
 
     Private Shared Function LocalPath(ByVal file As String) As String
