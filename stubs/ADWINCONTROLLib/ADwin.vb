@@ -25,7 +25,6 @@ Public Class ADwinClass
 
     Private booted As Boolean
     Private loaded(9) As Boolean                'loaded(n): process no. n is loaded
-    Private running As Boolean
     Private par(80) As Integer                  'par(n) is Par_n; par(0) is not used
     Private samples As New List(Of Integer)
     Private taken As Integer                    'samples taken since the start
@@ -40,7 +39,6 @@ Public Class ADwinClass
             Exit Sub
         End If
         booted = True
-        running = False
         Array.Clear(loaded, 0, loaded.Length)
         Array.Clear(par, 0, par.Length)
     End Sub
@@ -59,15 +57,13 @@ Public Class ADwinClass
 
     Public Sub Start_Process(ByVal no As Integer) Implements ADwin.Start_Process
         If Not IsLoaded(no) Then Exit Sub
-        running = True
-        par(10) = 1
+        par(10) = 1                             'Par_10 = 1 while the process runs
         samples = ReadSamples()
         taken = 0
     End Sub
 
     Public Sub Stop_Process(ByVal no As Integer) Implements ADwin.Stop_Process
         If Not IsLoaded(no) Then Exit Sub
-        running = False
         par(10) = 0
     End Sub
 
@@ -77,7 +73,7 @@ Public Class ADwinClass
             Last_Error = ERR_NOT_BOOTED
             Exit Sub
         End If
-        If running AndAlso taken < samples.Count Then
+        If par(10) = 1 AndAlso taken < samples.Count Then
             Dim sample As Integer = samples(taken)
             If taken = 0 OrElse sample < par(1) Then par(1) = sample    'MIN
             If taken = 0 OrElse sample > par(2) Then par(2) = sample    'MAX
