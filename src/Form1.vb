@@ -150,13 +150,8 @@ Public Class Form1
             Exit Sub                            'process not running
         End If
 
-        Dim wert_min, wert_max As Integer
-
-        wert_min = data(INDEX_PAR_MIN)          'acutal MIN value
-        wert_max = data(INDEX_PAR_MAX)          'acutal MAX value
-
-        TBmin.Text = CStr(wert_min)          'write MIN value to textbox
-        TBmax.Text = CStr(wert_max)          'write MAX value to textbox
+        TBmin.Text = CStr(data(INDEX_PAR_MIN))          'write MIN value to textbox
+        TBmax.Text = CStr(data(INDEX_PAR_MAX))          'write MAX value to textbox
     End Sub
 
 
