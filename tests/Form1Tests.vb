@@ -1,4 +1,4 @@
-' The jobs of Form1, each through the form as Main creates it and the device stand-in, with the
+' Tests of Form1, each through the form as Main creates it and the device stand-in, with the
 ' stand-in's drive C: and samples in a folder of each test's own.
 Public Class Form1Tests
     Implements IDisposable
